@@ -92,14 +92,92 @@ Public Class Form1
         cnothing2 = False
     End Sub 'clears mostly deprecated data
 
+    Private Sub dealwithsand()
+        For i = 0 To sand.Length - 1
+            If sand(i).IsEmpty = False Then
+                Dim below As New Point(sand(i).X, sand(i).Y + 1)
+                If ClientRectangle.Contains(below) Then
+                    clearcontains()
+                    checkfree(below)
+                    If cnothing = True Then
+                        sand(i) = below
+                    ElseIf cwater = True Then
+                        ' Sand is heavier than water, so the grain and the water below it swap places.
+                        For j = 0 To water.Length - 1
+                            If water(j) = below Then
+                                water(j) = sand(i)
+                                Exit For
+                            End If
+                        Next
+                        sand(i) = below
+                    End If
+                End If
+            End If
+        Next
+    End Sub 'sand falls, sinks through water and rests on anything else
+
     Private Sub dealwithmetal()
 
     End Sub
+
+    Private Sub dealwithwater()
+        For i = 0 To water.Length - 1
+            If water(i).IsEmpty = False Then
+                Dim below As New Point(water(i).X, water(i).Y + 1)
+                clearcontains()
+                checkfree(below)
+                If cnothing = True And ClientRectangle.Contains(below) Then
+                    water(i) = below
+                Else
+                    ' Blocked below, the water spreads one pixel to a side picked at random.
+                    randomnumber = rand.Next(0, 2)
+                    Dim side As New Point(water(i).X - 1, water(i).Y)
+                    If randomnumber = 1 Then
+                        side.X = water(i).X + 1
+                    End If
+                    clearcontains2()
+                    checkfree2(side)
+                    If cnothing2 = True And ClientRectangle.Contains(side) Then
+                        water(i) = side
+                    End If
+                End If
+            End If
+        Next
+    End Sub 'water falls, else flows sideways
 
     Private Sub Me_MouseDown(sender As System.Object, e As System.EventArgs) Handles MyBase.MouseDown
         emititem.Start()
 
     End Sub
+
+    Private Sub Me_MouseUp(sender As System.Object, e As System.EventArgs)
+        emititem.Stop()
+    End Sub
+
+    Private Sub emititem_Tick(sender As System.Object, e As System.EventArgs)
+        emitselected()
+    End Sub
+
+    Private Sub emitsand(point As Point)
+        emit(sand, point)
+    End Sub
+
+    Private Sub emitmetal(point As Point)
+        emit(metal, point)
+    End Sub
+
+    Private Sub emitwater(point As Point)
+        emit(water, point)
+    End Sub
+
+    Private Sub emit(pixels() As Point, point As Point)
+        For i = 0 To pixels.Length - 1
+            If pixels(i).IsEmpty = True Then
+                pixels(i) = point
+                Exit Sub
+            End If
+        Next
+    End Sub 'stores the point in the first free slot, a full array takes no more
 
     Private Sub emitselected()
 
@@ -201,6 +279,14 @@ Public Class Form1
 
     Private Sub btnwater_Click(sender As System.Object, e As System.EventArgs) Handles btnwater.Click
         curitem = "water"
+    End Sub
+
+    Private Sub btnreset_Click(sender As System.Object, e As System.EventArgs)
+        For i = 0 To sand.Length - 1
+            sand(i) = Point.Empty
+            metal(i) = Point.Empty
+            water(i) = Point.Empty
+        Next
     End Sub
 
     Protected Overrides Sub OnPaint(e As System.Windows.Forms.PaintEventArgs)
