@@ -4,6 +4,8 @@
 set -u
 cd "$(dirname "$0")"
 dotnet build all.slnx -nologo -v q || exit 1
+# The sound-card stand-in: ALSA's default output is a null device.
+export ALSA_CONFIG_PATH="$PWD/stubs/asound.conf"
 runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 log=$(mktemp)
 status=0
