@@ -42,6 +42,9 @@ Public Class Form1
         If ListView1.SelectedIndices.Count > 0 Then
             clickedindex = ListView1.SelectedIndices.Item(0)
         End If
+        ' File 2 is listed first once file 1 is destroyed. Its place is taken before any block
+        ' runs, so a shot that destroys file 1 does not also hit file 2.
+        Dim file2index As Integer = If(file1killed, 0, 1)
         If file1killed = False Then
             Dim selectedfileindex As Integer = clickedindex
             ' The string is compared to a number, so VB compares them as numbers. A clickedindex
@@ -53,7 +56,7 @@ Public Class Form1
         End If
         If file2killed = False Then
             Dim selectedfileindex As Integer = clickedindex
-            If selectedfileindex.ToString = 1 Then
+            If selectedfileindex.ToString = file2index Then
                 filecurrentsize2 -= gundamage
                 refill()
             End If

@@ -99,4 +99,18 @@ Public Class Form1Tests
             Assert.Equal("Money: 6", form.lblmoney.Text)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub Level2_HelpTxtCanBeShotAfterVersionHistory_AndEndsTheLevel()
+        Using form = Shown()
+            Shoot(form, 0, 20)
+            form.btncontinue.PerformClick()
+            Shoot(form, 0, 20)
+            Assert.Equal({"help.txt | Size: 35 Bytes"}, Listed(form))
+            Shoot(form, 0, 35)
+            Assert.True(form.pnllevelend.Visible)
+            Assert.StartsWith("Basic antivirus Destroyed", form.txtlevelinfo.Text)
+            Assert.Equal("Money: 8", form.lblmoney.Text)
+        End Using
+    End Sub
 End Class

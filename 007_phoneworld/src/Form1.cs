@@ -39,7 +39,7 @@ namespace phone_world
 		private System.Windows.Forms.Label _Label1;
 		private System.Windows.Forms.Button _btnquit;
 		private System.Windows.Forms.Button _btnhelp;
-		private int lastnumber;
+		private string lastnumber = "0";
 		private System.Random ranum;
 		/// <summary>
 		/// rings is used only as the countdown inside btnring_Click.
@@ -740,10 +740,8 @@ namespace phone_world
 				// come before the text is cleared.
 				this.playrecord();
 				// This runs only after a successful call, so redial only offers numbers that have
-				// a recording. The digits are parsed as an int, so leading zeros are dropped:
-				// dialing 007 stores 7, and redial then shows "7", which names a different file. A
-				// number too long for an int makes the conversion throw.
-				this.lastnumber = Conversions.ToInteger(this.txtphonenumber.Text);
+				// a recording. The digits are kept as dialled, leading zeros included.
+				this.lastnumber = this.txtphonenumber.Text;
 				this.txtphonenumber.Text = "";
 			}
 			else
@@ -833,7 +831,7 @@ namespace phone_world
 		private void btnredial_Click(object sender, EventArgs e)
 		{
 			// Before any successful call, lastnumber is 0, so redial shows "0".
-			this.txtphonenumber.Text = Conversions.ToString(this.lastnumber);
+			this.txtphonenumber.Text = this.lastnumber;
 		}
 
 		private void Form1_Load(object sender, EventArgs e)

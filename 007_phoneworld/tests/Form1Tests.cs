@@ -92,6 +92,17 @@ namespace phone_world.Tests
 		}
 
 		[Fact]
+		public void Redial_GivesBackALongNumberWithItsLeadingZero()
+		{
+			this.Record("0123456789");
+			this.Dial("0123456789");
+			this.form.btnring.PerformClick();
+			Assert.True(this.form.Enabled);
+			this.form.btnredial.PerformClick();
+			Assert.Equal("0123456789", this.form.txtphonenumber.Text);
+		}
+
+		[Fact]
 		public void Redial_ShowsZeroBeforeAnyCall()
 		{
 			this.form.btnredial.PerformClick();
