@@ -12,7 +12,9 @@ Public Class Form1
         Timer1.Start()
     End Sub
     Private Sub sync()
+        Dim shownbitmap As Image = PictureBox1.Image
         PictureBox1.Image = mybitmap
+        If shownbitmap IsNot Nothing And shownbitmap IsNot mybitmap Then shownbitmap.Dispose()
     End Sub
 
     Private Sub Timer1_Tick(sender As System.Object, e As System.EventArgs) Handles Timer1.Tick
@@ -55,8 +57,12 @@ Public Class Form1
     End Sub
 
     Private Sub Form1_Resize(sender As System.Object, e As System.EventArgs) Handles Me.Resize
-        ' Shown only once the next tick calls sync.
-        mybitmap = New Bitmap(PictureBox1.Width, PictureBox1.Height)
+        ' Shown only once the next tick calls sync. A box too small for one block (12 columns, 22
+        ' rows), as when the window is minimized, keeps the current bitmap.
+        If PictureBox1.Width > 11 And PictureBox1.Height > 21 Then
+            If mybitmap IsNot PictureBox1.Image Then mybitmap.Dispose()
+            mybitmap = New Bitmap(PictureBox1.Width, PictureBox1.Height)
+        End If
 
     End Sub
 End Class

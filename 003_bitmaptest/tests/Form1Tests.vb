@@ -70,4 +70,21 @@ Public Class Form1Tests
             Assert.Equal(form.PictureBox1.Size, form.PictureBox1.Image.Size)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub Resize_TooSmallForABlock_KeepsTheBitmapAndTicks()
+        Using form = Shown()
+            Dim before = form.PictureBox1.Image
+            ' No room at all, as when the window is minimized, then room for less than one block.
+            For Each client In {New Size(20, 20), New Size(31, 53)}
+                form.ClientSize = client
+                Application.DoEvents()
+                Tick(form.Timer1)
+                Assert.Same(before, form.PictureBox1.Image)
+            Next
+            form.ClientSize = New Size(300, 200)
+            Tick(form.Timer1)
+            Assert.Equal(form.PictureBox1.Size, form.PictureBox1.Image.Size)
+        End Using
+    End Sub
 End Class
