@@ -93,12 +93,12 @@ Partial Class Form1
         '
         'computericonsel
         '
-        Me.computericonsel.FileName = "OpenFileDialog1"
-        Me.computericonsel.Filter = "Icon (*.ico) |"
+        Me.computericonsel.FileName = ""
+        Me.computericonsel.Filter = "Icon (*.ico)|*.ico"
         '
         'userfilesiconsel
         '
-        Me.userfilesiconsel.FileName = "OpenFileDialog1"
+        Me.userfilesiconsel.FileName = ""
         '
         'userfileiconpreview
         '
@@ -156,15 +156,15 @@ Partial Class Form1
         '
         'networkiconsel
         '
-        Me.networkiconsel.FileName = "OpenFileDialog1"
+        Me.networkiconsel.FileName = ""
         '
         'recyclebinfulliconsel
         '
-        Me.recyclebinfulliconsel.FileName = "OpenFileDialog1"
+        Me.recyclebinfulliconsel.FileName = ""
         '
         'recyclebinemptysel
         '
-        Me.recyclebinemptysel.FileName = "OpenFileDialog1"
+        Me.recyclebinemptysel.FileName = ""
         '
         'recyclebinfulliconpreview
         '

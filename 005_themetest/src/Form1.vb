@@ -5,7 +5,7 @@ Public Class Form1
     Dim themewhole As String
     ''' <summary>
     ''' The defaults use the "file,-resourceId" form, pointing at icons inside a system DLL.
-    ''' settheme overwrites all five on each call.
+    ''' settheme overwrites each one whose dialog holds a chosen file.
     ''' </summary>
     Dim computericon As String = "%SystemRoot%\System32\imageres.dll,-109"
     Dim userfilesicon As String = "%SystemRoot%\System32\imageres.dll,-123"
@@ -41,7 +41,7 @@ Public Class Form1
     ''' Returns True only when the writer opened, wrote and closed without an exception. Any failure
     ''' returns False.
     ''' </summary>
-    Function SaveTextToFile(ByVal strData As String, ByVal FullPath As String, Optional ByVal ErrInfo As String = "") As Boolean
+    Function SaveTextToFile(ByVal strData As String, ByVal FullPath As String, Optional ByRef ErrInfo As String = "") As Boolean
         Dim bAns As Boolean = False
         Dim objReader As System.IO.StreamWriter
         Try
@@ -62,24 +62,25 @@ Public Class Form1
         ' Runs before saving so the text written reflects the latest selections, even if no Browse
         ' button was used.
         settheme()
-        SaveFileDialog1.ShowDialog()
+        If SaveFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         ' Writes themewhole to the chosen path. The StreamWriter path overload replaces any
         ' existing file.
-        SaveTextToFile(themewhole, SaveFileDialog1.FileName)
+        Dim errinfo As String = ""
+        If Not SaveTextToFile(themewhole, SaveFileDialog1.FileName, errinfo) Then MsgBox(errinfo)
     End Sub
 
     ''' <summary>
-    ''' Rebuilds the whole theme text from the five dialogs' current FileName values. It always
-    ''' replaces the defaults declared above, so themewhole matches the dialogs after every call.
+    ''' Rebuilds the whole theme text from the five dialogs' current FileName values. A dialog
+    ''' with no chosen file leaves its icon at the default declared above.
     ''' </summary>
     Private Sub settheme()
 
-        computericon = computericonsel.FileName.ToString()
-        userfilesicon = userfilesiconsel.FileName.ToString()
-        networkicon = networkiconsel.FileName.ToString()
-        recyclebinfullicon = recyclebinfulliconsel.FileName.ToString()
-        recyclebinemptyicon = recyclebinemptysel.FileName.ToString()
+        If computericonsel.FileName <> "" Then computericon = computericonsel.FileName.ToString()
+        If userfilesiconsel.FileName <> "" Then userfilesicon = userfilesiconsel.FileName.ToString()
+        If networkiconsel.FileName <> "" Then networkicon = networkiconsel.FileName.ToString()
+        If recyclebinfulliconsel.FileName <> "" Then recyclebinfullicon = recyclebinfulliconsel.FileName.ToString()
+        If recyclebinemptysel.FileName <> "" Then recyclebinemptyicon = recyclebinemptysel.FileName.ToString()
         ' Only the five icon values vary; every other line is the fixed default Aero set. The
         ' recycle bin section carries two values, Full and Empty, under one CLSID key, while the
         ' other icons each use DefaultValue.
@@ -89,7 +90,7 @@ Public Class Form1
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles btncomputericon.Click
-        computericonsel.ShowDialog()
+        If computericonsel.ShowDialog() <> DialogResult.OK Then Exit Sub
         settheme()
         ' settheme runs before the preview loads, so the theme text is updated first. This also
         ' holds when loading the preview image throws.
@@ -98,25 +99,25 @@ Public Class Form1
     End Sub
 
     Private Sub btnuserfileicon_Click(sender As Object, e As EventArgs) Handles btnuserfileicon.Click
-        userfilesiconsel.ShowDialog()
+        If userfilesiconsel.ShowDialog() <> DialogResult.OK Then Exit Sub
         settheme()
         userfileiconpreview.Image = Image.FromFile(userfilesiconsel.FileName)
     End Sub
 
     Private Sub btnnetworkicon_Click(sender As Object, e As EventArgs) Handles btnnetworkicon.Click
-        networkiconsel.ShowDialog()
+        If networkiconsel.ShowDialog() <> DialogResult.OK Then Exit Sub
         settheme()
         networkiconpreview.Image = Image.FromFile(networkiconsel.FileName)
     End Sub
 
     Private Sub btnrecyclebinfull_Click(sender As Object, e As EventArgs) Handles btnrecyclebinfull.Click
-        recyclebinfulliconsel.ShowDialog()
+        If recyclebinfulliconsel.ShowDialog() <> DialogResult.OK Then Exit Sub
         settheme()
         recyclebinfulliconpreview.Image = Image.FromFile(recyclebinfulliconsel.FileName)
     End Sub
 
     Private Sub btnrecyclebinempty_Click(sender As Object, e As EventArgs) Handles btnrecyclebinempty.Click
-        recyclebinemptysel.ShowDialog()
+        If recyclebinemptysel.ShowDialog() <> DialogResult.OK Then Exit Sub
         settheme()
         recyclebinemptyiconpreview.Image = Image.FromFile(recyclebinemptysel.FileName)
     End Sub

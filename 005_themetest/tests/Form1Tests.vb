@@ -19,11 +19,16 @@ Public Class Form1Tests
         Return form
     End Function
 
-    ' Answers the next modal file dialog as a user would: types the path and presses Open or Save.
+    ' Answers the next modal file dialog as a user would: types the path and presses Open or Save,
+    ' or presses Cancel where no path is given.
     Private Shared Sub Answer(dialog As FileDialog, fileName As String)
         Dim answerer As New Timer With {.Interval = 100}
         AddHandler answerer.Tick, Sub()
                                       answerer.Stop()
+                                      If fileName Is Nothing Then
+                                          CType(GetType(FileDialog).GetField("cancelButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), Button).PerformClick()
+                                          Return
+                                      End If
                                       CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), ComboBox).Text = fileName
                                       CType(GetType(FileDialog).GetField("openSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), Button).PerformClick()
                                   End Sub
@@ -64,6 +69,9 @@ Public Class Form1Tests
                 Tuple.Create(form.btnrecyclebinfull, form.recyclebinfulliconsel, form.recyclebinfulliconpreview, "Full="),
                 Tuple.Create(form.btnrecyclebinempty, form.recyclebinemptysel, form.recyclebinemptyiconpreview, "Empty=")}
             For Each icon In icons
+                Answer(icon.Item2, Nothing)
+                icon.Item1.PerformClick()
+                Assert.Null(icon.Item3.Image)
                 Dim png = NewPng(icon.Item1.Name)
                 Answer(icon.Item2, png)
                 icon.Item1.PerformClick()
@@ -78,6 +86,12 @@ Public Class Form1Tests
     Public Sub Make_WritesThemeWithTheChosenIconsToTheSavedFile()
         Using form = Shown()
             form.computericonsel.FileName = "/icons/computer.png"
+            Dim chosenOne = Path.Combine(folder, "one.theme")
+            Answer(form.SaveFileDialog1, chosenOne)
+            form.btnmake.PerformClick()
+            Assert.Equal("DefaultValue=/icons/computer.png", File.ReadAllLines(chosenOne)(6))
+            Assert.Equal("DefaultValue=%SystemRoot%\System32\imageres.dll,-123", File.ReadAllLines(chosenOne)(9))
+            Assert.Equal("Empty=%SystemRoot%\System32\imageres.dll,-55", File.ReadAllLines(chosenOne)(16))
             form.userfilesiconsel.FileName = "/icons/user.png"
             form.networkiconsel.FileName = "/icons/network.png"
             form.recyclebinfulliconsel.FileName = "/icons/full.png"
