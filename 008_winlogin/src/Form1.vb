@@ -117,22 +117,22 @@ Public Class Form1
 
                     If cells(I).yloc > Me.Height - cells(I).size Then
                         cells(I).yspeed = Math.Abs(cells(I).yspeed) * -1
-                    End If
-                    If cells(I).yup Then
-                        cells(I).yup = False
-                    Else
-                        cells(I).yup = True
+                        If cells(I).yup Then
+                            cells(I).yup = False
+                        Else
+                            cells(I).yup = True
+                        End If
                     End If
                 Else
 
 
                     If cells(I).yloc > Me.Height - (cells(I).size + 38) Then
                         cells(I).yspeed = Math.Abs(cells(I).yspeed) * -1
-                    End If
-                    If cells(I).yup Then
-                        cells(I).yup = False
-                    Else
-                        cells(I).yup = True
+                        If cells(I).yup Then
+                            cells(I).yup = False
+                        Else
+                            cells(I).yup = True
+                        End If
                     End If
                 End If
 
@@ -152,8 +152,7 @@ Public Class Form1
                     Case 1
                         num = rand.Next(0, 1000)
                         If num = 1 Then
-                            If cells(I).redup = True Then cells(I).redup = False
-                            If cells(I).redup = True Then cells(I).redup = True
+                            If cells(I).redup = True Then cells(I).redup = False Else cells(I).redup = True
 
                         End If
                         If cells(I).redup = False Then cells(I).red -= colorchangespeed
@@ -166,8 +165,7 @@ Public Class Form1
                     Case 2
                         num = rand.Next(0, 1000)
                         If num = 1 Then
-                            If cells(I).greenup = True Then cells(I).greenup = False
-                            If cells(I).greenup = True Then cells(I).greenup = True
+                            If cells(I).greenup = True Then cells(I).greenup = False Else cells(I).greenup = True
 
                         End If
                         If cells(I).greenup = False Then cells(I).green -= colorchangespeed
@@ -178,8 +176,7 @@ Public Class Form1
                     Case 3
                         num = rand.Next(0, 1000)
                         If num = 1 Then
-                            If cells(I).blueup = True Then cells(I).blueup = False
-                            If cells(I).blueup = True Then cells(I).blueup = True
+                            If cells(I).blueup = True Then cells(I).blueup = False Else cells(I).blueup = True
 
                         End If
                         If cells(I).blueup = False Then cells(I).blue -= colorchangespeed
