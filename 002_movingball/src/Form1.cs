@@ -26,29 +26,29 @@ namespace moving_ball
 						// Erasing at the previous position before drawing the new one matters
 						// because steps are 5 pixels and the sprite is 40, so old and new
 						// rectangles overlap.
-						CreateGraphics().FillRectangle(Brushes.White, prexloc, preyloc, 40, 40);
-						CreateGraphics().DrawImage(My.Resources.Resources.dig_dr0, xloc, yloc, 40, 40);
+						using (Graphics graphics = CreateGraphics()) graphics.FillRectangle(Brushes.White, prexloc, preyloc, 40, 40);
+						using (Graphics graphics = CreateGraphics()) graphics.DrawImage(My.Resources.Resources.dig_dr0, xloc, yloc, 40, 40);
 						break;
 					}
 
 				case "left":
 					{
-						CreateGraphics().FillRectangle(Brushes.White, prexloc, preyloc, 40, 40);
-						CreateGraphics().DrawImage(My.Resources.Resources.dig_l0, xloc, yloc, 40, 40);
+						using (Graphics graphics = CreateGraphics()) graphics.FillRectangle(Brushes.White, prexloc, preyloc, 40, 40);
+						using (Graphics graphics = CreateGraphics()) graphics.DrawImage(My.Resources.Resources.dig_l0, xloc, yloc, 40, 40);
 						break;
 					}
 
 				case "right":
 					{
-						CreateGraphics().FillRectangle(Brushes.White, prexloc, preyloc, 40, 40);
-						CreateGraphics().DrawImage(My.Resources.Resources.dig_r0, xloc, yloc, 40, 40);
+						using (Graphics graphics = CreateGraphics()) graphics.FillRectangle(Brushes.White, prexloc, preyloc, 40, 40);
+						using (Graphics graphics = CreateGraphics()) graphics.DrawImage(My.Resources.Resources.dig_r0, xloc, yloc, 40, 40);
 						break;
 					}
 
 				case "up":
 					{
-						CreateGraphics().FillRectangle(Brushes.White, prexloc, preyloc, 40, 40);
-						CreateGraphics().DrawImage(My.Resources.Resources.fly_r0, xloc, yloc, 40, 40);
+						using (Graphics graphics = CreateGraphics()) graphics.FillRectangle(Brushes.White, prexloc, preyloc, 40, 40);
+						using (Graphics graphics = CreateGraphics()) graphics.DrawImage(My.Resources.Resources.fly_r0, xloc, yloc, 40, 40);
 						break;
 					}
 			}
