@@ -89,9 +89,10 @@ Public Class Form1Tests
             Dim chosenOne = Path.Combine(folder, "one.theme")
             Answer(form.SaveFileDialog1, chosenOne)
             form.btnmake.PerformClick()
-            Assert.Equal("DefaultValue=/icons/computer.png", File.ReadAllLines(chosenOne)(6))
-            Assert.Equal("DefaultValue=%SystemRoot%\System32\imageres.dll,-123", File.ReadAllLines(chosenOne)(9))
-            Assert.Equal("Empty=%SystemRoot%\System32\imageres.dll,-55", File.ReadAllLines(chosenOne)(16))
+            Dim oneChosen = File.ReadAllLines(chosenOne)
+            Assert.Equal("DefaultValue=/icons/computer.png", oneChosen(6))
+            Assert.Equal("DefaultValue=%SystemRoot%\System32\imageres.dll,-123", oneChosen(9))
+            Assert.Equal("Empty=%SystemRoot%\System32\imageres.dll,-55", oneChosen(16))
             form.userfilesiconsel.FileName = "/icons/user.png"
             form.networkiconsel.FileName = "/icons/network.png"
             form.recyclebinfulliconsel.FileName = "/icons/full.png"
