@@ -15,8 +15,9 @@ trap 'kill $xvfb; wait $xvfb; rm -f "$log" "$log.display"' EXIT
 while [ ! -s "$log.display" ]; do kill -0 $xvfb || exit 1; sleep 0.1; done
 export DISPLAY=":$(cat "$log.display")"
 status=0
+# A test that waits on a dialog no one answers fails its assembly after ten minutes rather than hanging.
 for dll in */tests/bin/Debug/net48/*.Tests.dll; do
-  mono "$runner" "$dll" -noshadow -noappdomain -parallel none 2>&1 | tee -a "$log"
+  timeout 600 mono "$runner" "$dll" -noshadow -noappdomain -parallel none 2>&1 | tee -a "$log"
   [ "${PIPESTATUS[0]}" -eq 0 ] || status=1
 done
 awk '/Total: /{gsub(",", ""); for (i = 1; i < NF; i++) {if ($i == "Total:") t += $(i+1); if ($i == "Failed:" || $i == "Errors:") f += $(i+1); if ($i == "Skipped:") s += $(i+1)}}

@@ -20,8 +20,10 @@ Public Class Form1Tests
     End Function
 
     ' Answers the next modal file dialog as a user would: types the path and presses Open or Save,
-    ' or presses Cancel where no path is given.
+    ' or presses Cancel where no path is given. The dialog opens in the path's folder, as Mono refuses a typed
+    ' path while it shows a folder that does not exist (such as a missing ~/Desktop).
     Private Shared Sub Answer(dialog As FileDialog, fileName As String)
+        If fileName IsNot Nothing Then dialog.InitialDirectory = Path.GetDirectoryName(fileName)
         Dim answerer As New Timer With {.Interval = 100}
         AddHandler answerer.Tick, Sub()
                                       answerer.Stop()
