@@ -46,38 +46,32 @@ Public Class Form1
         ' runs, so a shot that destroys file 1 does not also hit file 2.
         Dim file2index As Integer = If(file1killed, 0, 1)
         If file1killed = False Then
-            Dim selectedfileindex As Integer = clickedindex
-            ' The string is compared to a number, so VB compares them as numbers. A clickedindex
-            ' of -1 matches no file.
-            If selectedfileindex.ToString = 0 Then
+            ' A clickedindex of -1 matches no file.
+            If clickedindex = 0 Then
                 filecurrentsize1 -= gundamage
                 refill()
             End If
         End If
         If file2killed = False Then
-            Dim selectedfileindex As Integer = clickedindex
-            If selectedfileindex.ToString = file2index Then
+            If clickedindex = file2index Then
                 filecurrentsize2 -= gundamage
                 refill()
             End If
         End If
         If file3killed = False Then
-            Dim selectedfileindex As Integer = clickedindex
-            If selectedfileindex.ToString = 2 Then
+            If clickedindex = 2 Then
                 filecurrentsize3 -= gundamage
                 refill()
             End If
         End If
         If file4killed = False Then
-            Dim selectedfileindex As Integer = clickedindex
-            If selectedfileindex.ToString = 3 Then
+            If clickedindex = 3 Then
                 filecurrentsize4 -= gundamage
                 refill()
             End If
         End If
         If file5killed = False Then
-            Dim selectedfileindex As Integer = clickedindex
-            If selectedfileindex.ToString = 4 Then
+            If clickedindex = 4 Then
                 filecurrentsize5 -= gundamage
                 refill()
             End If
