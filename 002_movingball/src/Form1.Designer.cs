@@ -135,7 +135,7 @@ namespace moving_ball
 			[System.Diagnostics.DebuggerNonUserCode(), System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
 			set
 			{
-				EventHandler val = Timer1_Tick;
+				EventHandler val = tdown_Tick;
 				if (_tdown != null)
 				{
 					_tdown.Tick -= val;

@@ -1,5 +1,3 @@
-using Microsoft.VisualBasic;
-using Microsoft.VisualBasic.CompilerServices;
 using System;
 using System.Drawing;
 using System.Windows.Forms;
@@ -18,7 +16,7 @@ namespace moving_ball
 		{
 			// Redraws only when a tick moves the sprite; CreateGraphics drawing is not repainted,
 			// so an invalidate or resize can wipe the sprite until the next step.
-			Label1.Text = "x = " + Conversions.ToString(xloc) + " // y = " + Conversions.ToString(yloc);
+			Label1.Text = "x = " + xloc + " // y = " + yloc;
 			switch (direction)
 			{
 				case "down":
@@ -85,7 +83,7 @@ namespace moving_ball
 				tright.Stop();
 		}
 
-		private void Timer1_Tick(object sender, EventArgs e)
+		private void tdown_Tick(object sender, EventArgs e)
 		{
 			// Checked arithmetic throws on overflow instead of wrapping; positions are never
 			// clamped to the window.
