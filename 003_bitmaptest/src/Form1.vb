@@ -8,7 +8,7 @@ Public Class Form1
         sync()
     End Sub
 
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles btnstart.Click
+    Private Sub btnstart_Click(sender As System.Object, e As System.EventArgs) Handles btnstart.Click
         Timer1.Start()
     End Sub
     Private Sub sync()
