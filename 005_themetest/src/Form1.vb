@@ -43,13 +43,13 @@ Public Class Form1
     ''' </summary>
     Function SaveTextToFile(ByVal strData As String, ByVal FullPath As String, Optional ByRef ErrInfo As String = "") As Boolean
         Dim bAns As Boolean = False
-        Dim objReader As System.IO.StreamWriter
+        Dim objWriter As System.IO.StreamWriter
         Try
-            objReader = New System.IO.StreamWriter(FullPath)
+            objWriter = New System.IO.StreamWriter(FullPath)
 
-            objReader.Write(strData)
+            objWriter.Write(strData)
 
-            objReader.Close()
+            objWriter.Close()
 
             bAns = True
         Catch Ex As Exception
@@ -58,7 +58,7 @@ Public Class Form1
         End Try
         Return bAns
     End Function
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles btnmake.Click
+    Private Sub btnmake_Click(sender As Object, e As EventArgs) Handles btnmake.Click
         ' Runs before saving so the text written reflects the latest selections, even if no Browse
         ' button was used.
         settheme()
@@ -76,11 +76,11 @@ Public Class Form1
     ''' </summary>
     Private Sub settheme()
 
-        If computericonsel.FileName <> "" Then computericon = computericonsel.FileName.ToString()
-        If userfilesiconsel.FileName <> "" Then userfilesicon = userfilesiconsel.FileName.ToString()
-        If networkiconsel.FileName <> "" Then networkicon = networkiconsel.FileName.ToString()
-        If recyclebinfulliconsel.FileName <> "" Then recyclebinfullicon = recyclebinfulliconsel.FileName.ToString()
-        If recyclebinemptysel.FileName <> "" Then recyclebinemptyicon = recyclebinemptysel.FileName.ToString()
+        If computericonsel.FileName <> "" Then computericon = computericonsel.FileName
+        If userfilesiconsel.FileName <> "" Then userfilesicon = userfilesiconsel.FileName
+        If networkiconsel.FileName <> "" Then networkicon = networkiconsel.FileName
+        If recyclebinfulliconsel.FileName <> "" Then recyclebinfullicon = recyclebinfulliconsel.FileName
+        If recyclebinemptysel.FileName <> "" Then recyclebinemptyicon = recyclebinemptysel.FileName
         ' Only the five icon values vary; every other line is the fixed default Aero set. The
         ' recycle bin section carries two values, Full and Empty, under one CLSID key, while the
         ' other icons each use DefaultValue.
@@ -89,7 +89,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles btncomputericon.Click
+    Private Sub btncomputericon_Click(sender As Object, e As EventArgs) Handles btncomputericon.Click
         If computericonsel.ShowDialog() <> DialogResult.OK Then Exit Sub
         settheme()
         ' settheme runs before the preview loads, so the theme text is updated first. This also
