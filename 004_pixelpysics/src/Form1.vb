@@ -228,12 +228,11 @@ Public Class Form1
 
 
     Private Sub delete(point As Point)
-        Dim check As New Point(point)
-        checkfree(check)
+        checkfree(point)
 
         If csand = True Then
             For i = 0 To sand.Length - 1
-                If sand(i) = check Then
+                If sand(i) = point Then
                     ' Setting both coordinates to Nothing (0) turns the slot back into
                     ' Point.Empty, which OnPaint skips. The loop keeps going, so duplicate entries
                     ' are cleared too.
@@ -244,7 +243,7 @@ Public Class Form1
         End If
         If cmetal = True Then
             For counterb = 0 To metal.Length - 1
-                If metal(counterb) = check Then
+                If metal(counterb) = point Then
                     metal(counterb).X = Nothing
                     metal(counterb).Y = Nothing
                 End If
@@ -252,7 +251,7 @@ Public Class Form1
         End If
         If cwater = True Then
             For counter = 0 To water.Length - 1
-                If water(counter) = check Then
+                If water(counter) = point Then
                     water(counter).X = Nothing
                     water(counter).Y = Nothing
                 End If
