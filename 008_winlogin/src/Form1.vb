@@ -265,7 +265,7 @@ Public Class Form1
         For I = 0 To cells.Length - 1
             If cells(I).xloc <> -50 Then
                 myBrush = New Drawing.SolidBrush(Drawing.Color.FromArgb(cells(I).red, cells(I).green, cells(I).blue))
-                e.Graphics.FillEllipse(myBrush, Convert.ToSingle(cells(I).xloc), Convert.ToSingle(cells(I).yloc), Convert.ToSingle(cells(I).size), Convert.ToSingle(cells(I).size))
+                e.Graphics.FillEllipse(myBrush, cells(I).xloc, cells(I).yloc, cells(I).size, cells(I).size)
                 myBrush.Dispose()
 
 
