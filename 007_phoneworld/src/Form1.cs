@@ -103,7 +103,7 @@ namespace phone_world
 			this.txtphonenumber.BackColor = System.Drawing.SystemColors.Control;
 			this.txtphonenumber.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle;
 			this.txtphonenumber.Enabled = false;
-			this.txtphonenumber.Font = new System.Drawing.Font("Arial", 15.75F, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(0));
+			this.txtphonenumber.Font = new System.Drawing.Font("Arial", 15.75F, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(0)));
 			this.txtphonenumber.Location = new System.Drawing.Point(14, 105);
 			this.txtphonenumber.Name = "txtphonenumber";
 			this.txtphonenumber.ReadOnly = true;
@@ -132,7 +132,7 @@ namespace phone_world
 			// 
 			// btn7
 			// 
-			this.btn7.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(0));
+			this.btn7.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, ((byte)(0)));
 			this.btn7.Location = new System.Drawing.Point(13, 12);
 			this.btn7.Name = "btn7";
 			this.btn7.Size = new System.Drawing.Size(30, 25);
@@ -142,7 +142,7 @@ namespace phone_world
 			// 
 			// btn8
 			// 
-			this.btn8.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(0));
+			this.btn8.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, ((byte)(0)));
 			this.btn8.Location = new System.Drawing.Point(49, 12);
 			this.btn8.Name = "btn8";
 			this.btn8.Size = new System.Drawing.Size(30, 25);
@@ -152,7 +152,7 @@ namespace phone_world
 			// 
 			// btn9
 			// 
-			this.btn9.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(0));
+			this.btn9.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, ((byte)(0)));
 			this.btn9.Location = new System.Drawing.Point(85, 12);
 			this.btn9.Name = "btn9";
 			this.btn9.Size = new System.Drawing.Size(30, 25);
@@ -162,7 +162,7 @@ namespace phone_world
 			// 
 			// btn4
 			// 
-			this.btn4.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(0));
+			this.btn4.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, ((byte)(0)));
 			this.btn4.Location = new System.Drawing.Point(13, 43);
 			this.btn4.Name = "btn4";
 			this.btn4.Size = new System.Drawing.Size(30, 25);
@@ -172,7 +172,7 @@ namespace phone_world
 			// 
 			// btn5
 			// 
-			this.btn5.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(0));
+			this.btn5.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, ((byte)(0)));
 			this.btn5.Location = new System.Drawing.Point(49, 43);
 			this.btn5.Name = "btn5";
 			this.btn5.Size = new System.Drawing.Size(30, 25);
@@ -182,7 +182,7 @@ namespace phone_world
 			// 
 			// btn6
 			// 
-			this.btn6.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(0));
+			this.btn6.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, ((byte)(0)));
 			this.btn6.Location = new System.Drawing.Point(85, 43);
 			this.btn6.Name = "btn6";
 			this.btn6.Size = new System.Drawing.Size(30, 25);
@@ -192,7 +192,7 @@ namespace phone_world
 			// 
 			// btn3
 			// 
-			this.btn3.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(0));
+			this.btn3.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, ((byte)(0)));
 			this.btn3.Location = new System.Drawing.Point(85, 74);
 			this.btn3.Name = "btn3";
 			this.btn3.Size = new System.Drawing.Size(30, 25);
@@ -202,7 +202,7 @@ namespace phone_world
 			// 
 			// btn2
 			// 
-			this.btn2.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(0));
+			this.btn2.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, ((byte)(0)));
 			this.btn2.Location = new System.Drawing.Point(49, 74);
 			this.btn2.Name = "btn2";
 			this.btn2.Size = new System.Drawing.Size(30, 25);
@@ -212,7 +212,7 @@ namespace phone_world
 			// 
 			// btn1
 			// 
-			this.btn1.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(0));
+			this.btn1.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, ((byte)(0)));
 			this.btn1.Location = new System.Drawing.Point(13, 74);
 			this.btn1.Name = "btn1";
 			this.btn1.Size = new System.Drawing.Size(30, 25);
@@ -222,7 +222,7 @@ namespace phone_world
 			// 
 			// btnredial
 			// 
-			this.btnredial.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(0));
+			this.btnredial.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, ((byte)(0)));
 			this.btnredial.Location = new System.Drawing.Point(121, 74);
 			this.btnredial.Name = "btnredial";
 			this.btnredial.Size = new System.Drawing.Size(30, 25);
@@ -232,7 +232,7 @@ namespace phone_world
 			// 
 			// btnc
 			// 
-			this.btnc.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(0));
+			this.btnc.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, ((byte)(0)));
 			this.btnc.Location = new System.Drawing.Point(121, 43);
 			this.btnc.Name = "btnc";
 			this.btnc.Size = new System.Drawing.Size(30, 25);
@@ -242,7 +242,7 @@ namespace phone_world
 			// 
 			// btn0
 			// 
-			this.btn0.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(0));
+			this.btn0.Font = new System.Drawing.Font("Microsoft Sans Serif", 8.25F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, ((byte)(0)));
 			this.btn0.Location = new System.Drawing.Point(121, 12);
 			this.btn0.Name = "btn0";
 			this.btn0.Size = new System.Drawing.Size(30, 25);
@@ -261,7 +261,7 @@ namespace phone_world
 			// Label1
 			// 
 			this.Label1.AutoSize = true;
-			this.Label1.Font = new System.Drawing.Font("Microsoft Sans Serif", 9.75F, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, Conversions.ToByte(0));
+			this.Label1.Font = new System.Drawing.Font("Microsoft Sans Serif", 9.75F, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(0)));
 			this.Label1.Location = new System.Drawing.Point(156, 9);
 			this.Label1.Name = "Label1";
 			this.Label1.Size = new System.Drawing.Size(122, 16);
