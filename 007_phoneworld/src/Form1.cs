@@ -4,7 +4,6 @@ using System.Diagnostics;
 using System.Drawing;
 using System.Windows.Forms;
 using Microsoft.VisualBasic;
-using Microsoft.VisualBasic.CompilerServices;
 using phone_world.My;
 using phone_world.My.Resources;
 using System.Runtime.CompilerServices;
@@ -654,7 +653,7 @@ namespace phone_world
 		{
 			// The Record button's caption doubles as the recorder state. "Record" means idle and
 			// "Stop" means recording, so changing these captions changes the behaviour.
-			if (Operators.CompareString(this.btnmake.Text, "Record", false) == 0)
+			if (this.btnmake.Text == "Record")
 			{
 				// This opens a fresh, empty waveaudio device under the alias recsound. Every later
 				// MCI command refers to that alias.
@@ -671,7 +670,7 @@ namespace phone_world
 			else
 			{
 				// Any other caption does nothing.
-				if (Operators.CompareString(this.btnmake.Text, "Stop", false) != 0)
+				if (this.btnmake.Text != "Stop")
 					return;
 				// Save must come before Stoprecord, because closing the recsound alias discards
 				// the unsaved recording. The file is named after the number currently shown, so an
@@ -702,7 +701,7 @@ namespace phone_world
 		private void playrecord()
 		{
 			// The path must match the one used by Saverecord.
-			phone_world.My.MyProject.Computer.Audio.Play("c:\\phone\\" + this.txtphonenumber.Text + ".wav", AudioPlayMode.Background);
+			MyProject.Computer.Audio.Play("c:\\phone\\" + this.txtphonenumber.Text + ".wav", AudioPlayMode.Background);
 		}
 
 		private void btnmake_Click(object sender, EventArgs e)
@@ -724,16 +723,14 @@ namespace phone_world
 			this.rings = this.ranum.Next(2, 6);
 			// The entry is added before the file check, so unknown numbers and an empty number
 			// also appear in the history.
-			this.ListBox1.Items.Add((object)this.txtphonenumber.Text);
+			this.ListBox1.Items.Add(this.txtphonenumber.Text);
 			// A number counts as known exactly when its .wav file exists under c:\phone.
 			if (System.IO.File.Exists("c:\\phone\\" + this.txtphonenumber.Text + ".wav"))
 			{
 				while (this.rings > 0)
 				{
-					phone_world.My.MyProject.Computer.Audio.Play((System.IO.Stream)phone_world.My.Resources.Resources.phone_ring, AudioPlayMode.WaitToComplete);
-					// Checked arithmetic is harmless here because rings never goes below 1 before
-					// this decrement.
-					this.rings = checked(this.rings - 1);
+					MyProject.Computer.Audio.Play(Resources.phone_ring, AudioPlayMode.WaitToComplete);
+					this.rings = this.rings - 1;
 				}
 				// Background play returns at once, so the form is re-enabled while the message is
 				// still playing. This call reads txtphonenumber.Text for the file name, so it must
@@ -751,10 +748,10 @@ namespace phone_world
 				this.rings = 6;
 				while (this.rings > 0)
 				{
-					phone_world.My.MyProject.Computer.Audio.Play((System.IO.Stream)phone_world.My.Resources.Resources.phone_ring, AudioPlayMode.WaitToComplete);
-					this.rings = checked(this.rings - 1);
+					MyProject.Computer.Audio.Play(Resources.phone_ring, AudioPlayMode.WaitToComplete);
+					this.rings = this.rings - 1;
 				}
-				phone_world.My.MyProject.Computer.Audio.Play((System.IO.Stream)phone_world.My.Resources.Resources.failedconnection, AudioPlayMode.WaitToComplete);
+				MyProject.Computer.Audio.Play(Resources.failedconnection, AudioPlayMode.WaitToComplete);
 				this.txtphonenumber.Text = "";
 			}
 			this.Enabled = true;
@@ -765,61 +762,61 @@ namespace phone_world
 			this.txtphonenumber.Text = this.txtphonenumber.Text + "1";
 			// Each key press blocks until the click sound finishes, so rapid presses are handled
 			// one after another.
-			phone_world.My.MyProject.Computer.Audio.Play((System.IO.Stream)phone_world.My.Resources.Resources.phone_button_press, AudioPlayMode.WaitToComplete);
+			MyProject.Computer.Audio.Play(Resources.phone_button_press, AudioPlayMode.WaitToComplete);
 		}
 
 		private void btn2_Click(object sender, EventArgs e)
 		{
 			this.txtphonenumber.Text = this.txtphonenumber.Text + "2";
-			phone_world.My.MyProject.Computer.Audio.Play((System.IO.Stream)phone_world.My.Resources.Resources.phone_button_press, AudioPlayMode.WaitToComplete);
+			MyProject.Computer.Audio.Play(Resources.phone_button_press, AudioPlayMode.WaitToComplete);
 		}
 
 		private void btn3_Click(object sender, EventArgs e)
 		{
 			this.txtphonenumber.Text = this.txtphonenumber.Text + "3";
-			phone_world.My.MyProject.Computer.Audio.Play((System.IO.Stream)phone_world.My.Resources.Resources.phone_button_press, AudioPlayMode.WaitToComplete);
+			MyProject.Computer.Audio.Play(Resources.phone_button_press, AudioPlayMode.WaitToComplete);
 		}
 
 		private void btn4_Click(object sender, EventArgs e)
 		{
 			this.txtphonenumber.Text = this.txtphonenumber.Text + "4";
-			phone_world.My.MyProject.Computer.Audio.Play((System.IO.Stream)phone_world.My.Resources.Resources.phone_button_press, AudioPlayMode.WaitToComplete);
+			MyProject.Computer.Audio.Play(Resources.phone_button_press, AudioPlayMode.WaitToComplete);
 		}
 
 		private void btn5_Click(object sender, EventArgs e)
 		{
 			this.txtphonenumber.Text = this.txtphonenumber.Text + "5";
-			phone_world.My.MyProject.Computer.Audio.Play((System.IO.Stream)phone_world.My.Resources.Resources.phone_button_press, AudioPlayMode.WaitToComplete);
+			MyProject.Computer.Audio.Play(Resources.phone_button_press, AudioPlayMode.WaitToComplete);
 		}
 
 		private void btn6_Click(object sender, EventArgs e)
 		{
 			this.txtphonenumber.Text = this.txtphonenumber.Text + "6";
-			phone_world.My.MyProject.Computer.Audio.Play((System.IO.Stream)phone_world.My.Resources.Resources.phone_button_press, AudioPlayMode.WaitToComplete);
+			MyProject.Computer.Audio.Play(Resources.phone_button_press, AudioPlayMode.WaitToComplete);
 		}
 
 		private void btn7_Click(object sender, EventArgs e)
 		{
 			this.txtphonenumber.Text = this.txtphonenumber.Text + "7";
-			phone_world.My.MyProject.Computer.Audio.Play((System.IO.Stream)phone_world.My.Resources.Resources.phone_button_press, AudioPlayMode.WaitToComplete);
+			MyProject.Computer.Audio.Play(Resources.phone_button_press, AudioPlayMode.WaitToComplete);
 		}
 
 		private void btn8_Click(object sender, EventArgs e)
 		{
 			this.txtphonenumber.Text = this.txtphonenumber.Text + "8";
-			phone_world.My.MyProject.Computer.Audio.Play((System.IO.Stream)phone_world.My.Resources.Resources.phone_button_press, AudioPlayMode.WaitToComplete);
+			MyProject.Computer.Audio.Play(Resources.phone_button_press, AudioPlayMode.WaitToComplete);
 		}
 
 		private void btn9_Click(object sender, EventArgs e)
 		{
 			this.txtphonenumber.Text = this.txtphonenumber.Text + "9";
-			phone_world.My.MyProject.Computer.Audio.Play((System.IO.Stream)phone_world.My.Resources.Resources.phone_button_press, AudioPlayMode.WaitToComplete);
+			MyProject.Computer.Audio.Play(Resources.phone_button_press, AudioPlayMode.WaitToComplete);
 		}
 
 		private void btn0_Click(object sender, EventArgs e)
 		{
 			this.txtphonenumber.Text = this.txtphonenumber.Text + "0";
-			phone_world.My.MyProject.Computer.Audio.Play((System.IO.Stream)phone_world.My.Resources.Resources.phone_button_press, AudioPlayMode.WaitToComplete);
+			MyProject.Computer.Audio.Play(Resources.phone_button_press, AudioPlayMode.WaitToComplete);
 		}
 
 		private void btnc_Click(object sender, EventArgs e)
@@ -838,7 +835,7 @@ namespace phone_world
 		{
 			// This makes sure the recording folder exists before any save. It is left as is if
 			// already present.
-			phone_world.My.MyProject.Computer.FileSystem.CreateDirectory("C:\\phone");
+			MyProject.Computer.FileSystem.CreateDirectory("C:\\phone");
 		}
 
 		private void btnquit_Click(object sender, EventArgs e)
